@@ -256,11 +256,11 @@ Public Class OBJForm
             Case 0
                 fio.WriteString("<form method=post id='" + ObjectName + "' name='" + ObjectName + "' action='http://www.formservice.example/services/form2email2.asp' " + onevents + ">")
             Case 1
-                fio.WriteString("<form method=post id='" + ObjectName + "' name='" + ObjectName + "' enctype='text/plain' action='" + m_Action + "' " + onevents + ">")
+                fio.WriteString("<form method=post id='" + ObjectName + "' name='" + ObjectName + "' enctype='text/plain' action='" + Net.WebUtility.HtmlEncode(m_Action) + "' " + onevents + ">")
             Case 2
-                fio.WriteString("<form method=post id='" + ObjectName + "' name='" + ObjectName + "' action='" + m_Action + "' " + onevents + ">")
+                fio.WriteString("<form method=post id='" + ObjectName + "' name='" + ObjectName + "' action='" + Net.WebUtility.HtmlEncode(m_Action) + "' " + onevents + ">")
             Case 3
-                fio.WriteString("<form method=post id='" + ObjectName + "' name='" + ObjectName + "' action='" + m_Action + "' " + onevents + ">")
+                fio.WriteString("<form method=post id='" + ObjectName + "' name='" + ObjectName + "' action='" + Net.WebUtility.HtmlEncode(m_Action) + "' " + onevents + ">")
         End Select
         m_kernel.GetListObjectName(m_listobjname)
         If m_listobjname Is Nothing Then Exit Function
@@ -282,9 +282,9 @@ Public Class OBJForm
             fio.WriteString("<input type='hidden' name='lmcheck' value='0'>")
             fio.WriteString("<input type='hidden' name='lmserialwc' value=''>")
             fio.WriteString("<input type='hidden' name='lmto' value=''>")
-            fio.WriteString("<input type='hidden' name='lmfrom' value='" + m_from + "'>")
-            fio.WriteString("<input type='hidden' name='lmsubject' value='" + m_subject + "'>")
-            fio.WriteString("<input type='hidden' name='lmadr' value='" + m_urlback + "'>")
+            fio.WriteString("<input type='hidden' name='lmfrom' value='" + Net.WebUtility.HtmlEncode(m_from) + "'>")
+            fio.WriteString("<input type='hidden' name='lmsubject' value='" + Net.WebUtility.HtmlEncode(m_subject) + "'>")
+            fio.WriteString("<input type='hidden' name='lmadr' value='" + Net.WebUtility.HtmlEncode(m_urlback) + "'>")
             fio.WriteString("<input type='hidden' name='lmserial' value=''>")
             fio.WriteString("<input type='hidden' name='lmserialemail' value=''>")
         End If

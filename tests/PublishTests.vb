@@ -14,7 +14,7 @@ Public Class PublishTests
         CType(host.Kernel.Objects(2), LMFField.OBJFField).m_OwnerForm = "Form2"
         CType(host.Kernel.Objects(3), LMFField.OBJFField).m_objectwrp.PublishOnInternet = False
         host.Form.m_to = "to@site.example"
-        host.Form.m_subject = "Hello"
+        host.Form.m_subject = "Bob's <form>"
         Dim js As String = Nothing
         Dim html As String = Publish(host, js)
         Assert.StartsWith("<form method=post id='Form1' name='Form1' action='http://www.formservice.example/services/form2email2.asp' onsubmit=FireEvent('Form1','_OnSubmit') onreset=FireEvent('Form1','_OnReset')>", html)
@@ -22,7 +22,7 @@ Public Class PublishTests
         Assert.Contains("<input type='text' id='Email' name='Email'>", html)
         Assert.DoesNotContain("Other", html)
         Assert.DoesNotContain("Hidden", html)
-        Assert.Contains("<input type='hidden' name='lmsubject' value='Hello'>", html)
+        Assert.Contains("<input type='hidden' name='lmsubject' value='Bob&#39;s &lt;form&gt;'>", html)
         Assert.Contains("</form>" + Environment.NewLine + "FormFieldBind('Form1','Name');", html)
         Assert.Contains("FormFieldBind('Form1','Email');", html)
         ' v3 is the To address: each character turns into four hex digits, twice over.
@@ -36,6 +36,7 @@ Public Class PublishTests
     <InlineData(1, "mailto:a@site.example", "enctype='text/plain' action='mailto:a@site.example'")>
     <InlineData(2, "http://site.example/post", "name='Form1' action='http://site.example/post'")>
     <InlineData(3, "javascript:go()", "name='Form1' action='javascript:go()'")>
+    <InlineData(3, "javascript:go('a')", "name='Form1' action='javascript:go(&#39;a&#39;)'")>
     Public Sub PublishWritesTheFormTagOfTheActionType(ByVal type As Integer, ByVal action As String, ByVal tag As String)
         Dim host As New Host({"Name"})
         host.Form.m_actionType = type

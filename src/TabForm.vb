@@ -128,10 +128,10 @@ Public Class TabForm
                 LabelEmail.Visible = True
                 LabelJavascript.Visible = False
                 LabelURL.Visible = False
-                ' This assumes m_Action starts with the prefix. For "mailto:a@b" pos is 1, so Mid
-                ' starts at 8 and shows "a@b".
+                ' For "mailto:a@b" pos is 1, so Mid starts at 8 and shows "a@b". An action without
+                ' the prefix, as after a change of type, shows whole.
                 pos = InStr(m_form.m_Action, "mailto:")
-                TextAction.Text = Mid(m_form.m_Action, pos + 7)
+                TextAction.Text = Mid(m_form.m_Action, If(pos > 0, pos + 7, 1))
                 Panel2.Visible = True
                 panDALSATIX.Visible = False
             Case 2
@@ -150,7 +150,7 @@ Public Class TabForm
                 ' Same as the mailto case. "javascript:" is 11 characters, so the text after it
                 ' starts at pos + 11.
                 pos = InStr(m_form.m_Action, "javascript:")
-                TextAction.Text = Mid(m_form.m_Action, pos + 11)
+                TextAction.Text = Mid(m_form.m_Action, If(pos > 0, pos + 11, 1))
                 Panel2.Visible = True
                 panDALSATIX.Visible = False
         End Select
@@ -342,10 +342,10 @@ Public Class TabForm
             Dim pos As Integer
             If m_form.m_actionType = 3 Then
                 pos = InStr(m_form.m_Action, "javascript:")
-                TextAction.Text = Mid(m_form.m_Action, pos + 11)
+                TextAction.Text = Mid(m_form.m_Action, If(pos > 0, pos + 11, 1))
             ElseIf m_form.m_actionType = 1 Then
                 pos = InStr(m_form.m_Action, "mailto:")
-                TextAction.Text = Mid(m_form.m_Action, pos + 7)
+                TextAction.Text = Mid(m_form.m_Action, If(pos > 0, pos + 7, 1))
             Else
                 TextAction.Text = m_form.m_Action
             End If
@@ -357,12 +357,14 @@ Public Class TabForm
     Private Sub TextAction_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextAction.LostFocus
         Try
             If m_form.m_Action = TextAction.Text Then Exit Sub
+            If m_form.m_actionType = 3 And m_form.m_Action = "javascript:" & TextAction.Text Then Exit Sub
+            If m_form.m_actionType = 1 And m_form.m_Action = "mailto:" & TextAction.Text Then Exit Sub
             m_kernel.PushUndoModifyObject(m_objwrp, False)
-            ' The stored action gets the "javascript:" or "mailto:" prefix back. The box shows it
-            ' without the prefix.
-            If m_form.m_actionType = 3 Then
+            ' The stored action gets the "javascript:" or "mailto:" prefix back, unless the box is
+            ' empty. The box shows it without the prefix.
+            If m_form.m_actionType = 3 And TextAction.Text <> "" Then
                 m_form.m_Action = "javascript:" & TextAction.Text
-            ElseIf m_form.m_actionType = 1 Then
+            ElseIf m_form.m_actionType = 1 And TextAction.Text <> "" Then
                 m_form.m_Action = "mailto:" & TextAction.Text
             Else
                 m_form.m_Action = TextAction.Text

@@ -28,6 +28,7 @@ Public Class TabFormTests
     <InlineData(1, "mailto:a@site.example", "LabelEmail", "a@site.example")>
     <InlineData(2, "http://site.example/post", "LabelURL", "http://site.example/post")>
     <InlineData(3, "javascript:go()", "LabelJavascript", "go()")>
+    <InlineData(1, "a@site.example", "LabelEmail", "a@site.example")>
     Public Sub TheTabShowsTheActionWithoutItsPrefix(ByVal type As Integer, ByVal action As String, ByVal label As String, ByVal shown As String)
         m_host.Form.m_actionType = type
         m_host.Form.m_Action = action
@@ -65,6 +66,20 @@ Public Class TabFormTests
         Assert.Equal("javascript:go()", m_host.Form.m_Action)
         Assert.Equal(2, m_host.Kernel.UndoEntries.Count)
         Assert.Equal("", Find("TextError").Text)
+    End Sub
+
+    <Fact>
+    Public Sub EscapeAfterATypeChangeShowsTheWholeActionAndAClearedBoxIsAnEmptyAction()
+        m_host.Form.m_actionType = 2
+        m_host.Form.m_Action = "a@site.example"
+        Show()
+        CType(Find("RadioEMail"), RadioButton).Checked = True
+        Key("TextAction", Keys.Escape)
+        Assert.Equal("a@site.example", Find("TextAction").Text)
+        Find("TextAction").Text = ""
+        Key("TextAction", Keys.Enter)
+        Assert.Equal("", m_host.Form.m_Action)
+        Assert.Equal("The action is empty.", Find("TextError").Text)
     End Sub
 
     <Fact>

@@ -168,8 +168,8 @@ Public Class OBJForm
     Public Overrides Sub Draw(ByVal graf As System.Drawing.Graphics, ByVal xi As Integer, ByVal yi As Integer, ByVal wi As Integer, ByVal hi As Integer)
         graf.FillRectangle(Brushes.LightGray, xi, yi, wi, hi)
         Dim marginx As Integer = (m_objectwrp.w - m_bmpDraw.Width) / 2 + 0.5
-        Dim margini As Integer = (m_objectwrp.h - m_bmpDraw.Height) / 2 + 0.5
-        graf.DrawImage(m_bmpDraw, xi + marginx, yi + margini)
+        Dim marginy As Integer = (m_objectwrp.h - m_bmpDraw.Height) / 2 + 0.5
+        graf.DrawImage(m_bmpDraw, xi + marginx, yi + marginy)
     End Sub
 
     Public Overrides Sub DrawThumbnail(ByVal graf As System.Drawing.Graphics, ByVal wi As Integer, ByVal hi As Integer)

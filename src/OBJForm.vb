@@ -247,7 +247,7 @@ Public Class OBJForm
     End Function
 
     Public Overrides Function ExportHTMLLayoutObjectPre(ByVal fio As KernFileIO.KernFileIO, ByVal strFrameStart As String, ByVal strFrameEnd As String, ByVal alt As String, ByVal userid As String, ByRef tab As Integer) As Boolean
-        Dim m_listobjname() As String
+        Dim listobjname() As String
         Dim i As Integer
         Dim objmanage As KernelManageObject.CLMManageObject
         Dim field As LMFField.OBJFField
@@ -262,10 +262,10 @@ Public Class OBJForm
             Case 3
                 fio.WriteString("<form method=post id='" + ObjectName + "' name='" + ObjectName + "' action='" + Net.WebUtility.HtmlEncode(m_Action) + "' " + onevents + ">")
         End Select
-        m_kernel.GetListObjectName(m_listobjname)
-        If m_listobjname Is Nothing Then Exit Function
-        For i = 1 To m_listobjname.Count - 1
-            objmanage = m_kernelmanage.GetManageObjectFromName(m_kernel, m_listobjname.GetValue(i))
+        m_kernel.GetListObjectName(listobjname)
+        If listobjname Is Nothing Then Exit Function
+        For i = 1 To listobjname.Count - 1
+            objmanage = m_kernelmanage.GetManageObjectFromName(m_kernel, listobjname(i))
             If objmanage Is Nothing Then Continue For
             If objmanage.ObjectName = "" Then Continue For
             If TypeOf (objmanage) Is LMFField.OBJFField Then
@@ -294,14 +294,14 @@ Public Class OBJForm
 
     ' Writes sequentialy dhtml mui-api game objects calls for the object to the KernFileIO text file
     Public Overrides Function ExportToDHTML(ByVal fio As KernFileIO.KernFileIO, ByVal userid As String, ByVal strBaseParam As String) As Boolean
-        Dim m_listobjname() As String
+        Dim listobjname() As String
         Dim i As Integer
         Dim objmanage As KernelManageObject.CLMManageObject
         Dim field As LMFField.OBJFField
-        m_kernel.GetListObjectName(m_listobjname)
-        If m_listobjname Is Nothing Then Exit Function
-        For i = 1 To m_listobjname.Count - 1
-            objmanage = m_kernelmanage.GetManageObjectFromName(m_kernel, m_listobjname.GetValue(i))
+        m_kernel.GetListObjectName(listobjname)
+        If listobjname Is Nothing Then Exit Function
+        For i = 1 To listobjname.Count - 1
+            objmanage = m_kernelmanage.GetManageObjectFromName(m_kernel, listobjname(i))
             If objmanage Is Nothing Then Continue For
             If objmanage.ObjectName = "" Then Continue For
             If TypeOf (objmanage) Is LMFField.OBJFField Then

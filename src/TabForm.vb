@@ -36,8 +36,8 @@ Public Class TabForm
 
     End Sub
 
-    Private Sub GetValueAndAssValueFormString(ByVal str As String, ByRef value As String, ByRef associate As String)
-        'The sting str MUST be in the form .....[....]
+    Private Sub GetValueAndAssociateFromString(ByVal str As String, ByRef value As String, ByRef associate As String)
+        'The string str MUST be in the form .....[....]
         Dim posFirstChar As Integer
         Dim posLastChar As Integer
         value = str

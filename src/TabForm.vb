@@ -101,7 +101,7 @@ Public Class TabForm
     ''' RadioDALSATIX checked.
     ''' </summary>
     Private Sub FillFormTab()
-        Dim pos As Object
+        Dim pos As Integer
         Select Case m_form.m_actionType
             Case 0
                 RadioDALSATIX.Checked = True
